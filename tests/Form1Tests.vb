@@ -1,5 +1,3 @@
-Imports VB6_FRX_Parse_To_Image
-
 ' Makes the main form the way My.MyApplication does when the program starts.
 Friend Class App
     Inherits VB6_FRX_Parse_To_Image.My.MyApplication
