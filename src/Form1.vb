@@ -10,6 +10,7 @@ Public Class Form1
         OpenFileDialog1.ShowDialog()
         If OpenFileDialog1.FileName <> "" Then SplitContainer3.Visible = True
         If OpenFileDialog1.FileName = "" Then Exit Sub
+        ListBox1.Items.Clear()
         ' The .frm file must sit beside the chosen file with the same name.
         Dim ReaderListBox As New IO.StreamReader(OpenFileDialog1.FileName.Replace(".FRX", ".FRM").Replace(".frx", ".frm"))
         While Not ReaderListBox.EndOfStream
@@ -27,6 +28,7 @@ Public Class Form1
         Cursor = Cursors.WaitCursor
 
         Dim LstKeys As New Microsoft.VisualBasic.Collection
+        Dim ImgOffset As Integer = -1
         Dim Reader As New IO.StreamReader(OpenFileDialog1.FileName.Replace(".FRX", ".FRM").Replace(".frx", ".frm"))
         'читаем структуру
         While Not Reader.EndOfStream
@@ -48,6 +50,8 @@ ReadKeys:
                 Dim asd As String() = line.Split("""")
                 LstKeys.Add(asd(1))
             End If
+            ' The list's images start at its first Picture offset, in hex after the colon.
+            If line.Contains("Picture") And ImgOffset = -1 Then ImgOffset = Convert.ToInt32(line.Substring(line.LastIndexOf(":") + 1).Trim(), 16)
             ' The key scan stops at the first END line, whatever its case.
             If line.Trim() = "END" Then Exit While
         End While
@@ -73,7 +77,7 @@ ReadKeys:
 
         Dim i As Integer
         Dim j As Integer = 1
-        For i = 0 To Buffer.Length - 3
+        For i = Math.Max(ImgOffset, 0) To Buffer.Length - 3
             ProgressBar1.PerformStep()
             ' An image is taken to start wherever the bytes 66, 77, 246 appear in a row. The same
             ' test below finds where the next one starts.
@@ -88,11 +92,11 @@ ReadKeys:
                     k += 1
                 Loop
                 Dim Length As Integer
-                ' If no later marker was found, k stopped at the end of the scan, so the last
-                ' image runs on to there.
+                ' If no later marker was found, k stopped at the file's last byte, so the last
+                ' image runs on to the end of the file.
                 If nextK = 0 Then
                     '.frx kolhoz
-                    Length = (k - i)
+                    Length = (k - i + 1)
                 Else
                     ' The image ends 29 bytes before the next marker. For example, i = 100 and
                     ' nextK = 1000 give Length 871, so bytes 100 to 970 are copied.
@@ -101,7 +105,7 @@ ReadKeys:
 
 
 
-                Dim arr(Length) As Byte
+                Dim arr(Length - 1) As Byte
                 Array.Clear(arr, 0, arr.Length)
                 Array.ConstrainedCopy(Buffer, i, arr, 0, Length)
 

@@ -17,9 +17,11 @@ Begin VB.Form Form1
    Begin MSComctlLib.ImageList ImageList1
       BeginProperty Images
          BeginProperty ListImage1
+            Picture         =   ""Form1.frx"":0000
             Key             =   ""open""
          EndProperty
          BeginProperty ListImage2
+            Picture         =   ""Form1.frx"":0023
             Key             =   ""it's""
          EndProperty
       EndProperty
@@ -29,6 +31,7 @@ Begin VB.Form Form1
    Begin MSComctlLib.ImageList ImageList2
       BeginProperty Images
          BeginProperty ListImage1
+            Picture         =   ""Form1.frx"":0044
             Key             =   ""later""
          EndProperty
       EndProperty
@@ -99,9 +102,9 @@ End
         ChooseFrx(TwoImages)
         Form.ListBox1.SelectedIndex = 0
         Dim expected = "Insert SY_Image(Image,Alias)" & Environment.NewLine &
-                       "Values(0x424DF601020300,'open')" & Environment.NewLine &
+                       "Values(0x424DF6010203,'open')" & Environment.NewLine &
                        "Insert SY_Image(Image,Alias)" & Environment.NewLine &
-                       "Values(0x424DF60400,'it''s')" & Environment.NewLine
+                       "Values(0x424DF60405,'it''s')" & Environment.NewLine
         Assert.Equal(expected, Form.TextBox1.Text)
         Assert.False(Form.ProgressBar1.Visible)
     End Sub
@@ -114,6 +117,9 @@ End
         Form.ListBox1.SelectedIndex = 0
         Dim aliases = Text.RegularExpressions.Regex.Matches(Form.TextBox1.Text, ",'(.*)'\)").Cast(Of Text.RegularExpressions.Match)()
         Assert.Equal({"open", "it''s"}, aliases.Select(Function(m) m.Groups(1).Value))
+        ' A later list's images start at its first Picture offset in the .frx.
+        Form.ListBox1.SelectedIndex = 2
+        Assert.Equal("Insert SY_Image(Image,Alias)" & Environment.NewLine & "Values(0x424DF6,'later')" & Environment.NewLine, Form.TextBox1.Text)
     End Sub
 
     <Fact>
