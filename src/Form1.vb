@@ -47,8 +47,8 @@ ReadKeys:
             Dim line As String = Reader.ReadLine()
             If line.Contains("Key") Then
                 ' The key is the text between the first pair of double quotes.
-                Dim asd As String() = line.Split("""")
-                LstKeys.Add(asd(1))
+                Dim LineParts As String() = line.Split("""")
+                LstKeys.Add(LineParts(1))
             End If
             ' The list's images start at its first Picture offset, in hex after the colon.
             If line.Contains("Picture") And ImgOffset = -1 Then ImgOffset = Convert.ToInt32(line.Substring(line.LastIndexOf(":") + 1).Trim(), 16)
