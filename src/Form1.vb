@@ -100,7 +100,7 @@ ReadKeys:
                 Else
                     ' The image ends 29 bytes before the next marker. For example, i = 100 and
                     ' nextK = 1000 give Length 871, so bytes 100 to 970 are copied.
-                    Length = (nextK - (28) - i - 1)
+                    Length = (nextK - 28 - i - 1)
                 End If
 
 
